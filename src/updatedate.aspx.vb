@@ -1,0 +1,4 @@
+Public Partial Class admin_updatedate
+    Inherits System.Web.UI.Page
+
+End Class

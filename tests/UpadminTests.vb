@@ -1,0 +1,23 @@
+Public Class UpadminTests
+    Private Shared Function Change(password As String, again As String) As String
+        Dim site As New Site()
+        site.Open("upadmin.aspx")
+        Return site.Post(New Dictionary(Of String, String) From {{"TextBox1", "admin"}, {"TextBox2", password}, {"TextBox3", again}, {"Button2", "修改"}})
+    End Function
+
+    <Fact>
+    Public Sub ChangesThePasswordToItsSha1()
+        Assert.Contains("密码修改成功，请保存好", Change("新密码1", "新密码1"))
+        Dim sha1 = Convert.ToHexString(Security.Cryptography.SHA1.HashData(Text.Encoding.UTF8.GetBytes("新密码1")))
+        Assert.Equal(sha1, Site.Sql("SELECT passwd FROM adminlogin WHERE user = ?", "admin"))
+    End Sub
+
+    <Fact>
+    Public Sub RefusesAnEmptyOrDifferentPassword()
+        Dim before = Site.Sql("SELECT passwd FROM adminlogin WHERE user = ?", "admin")
+        For Each pair In {({"", ""}), ({"abc", "abd"}), ({"abc", ""})}
+            Assert.Contains("你的输入有错误，请自行查询！", Change(pair(0), pair(1)))
+            Assert.Equal(before, Site.Sql("SELECT passwd FROM adminlogin WHERE user = ?", "admin"))
+        Next
+    End Sub
+End Class

@@ -39,7 +39,10 @@ Public Class Site
 
     ' The name of the page's input that holds value.
     Public Function FieldWith(value As String) As String
-        Return Attr(Regex.Match(Page, "<input [^>]*value=""" & Regex.Escape(WebUtility.HtmlEncode(value)) & """[^>]*>").Value, "name")
+        For Each m As Match In Regex.Matches(Page, "<input [^>]*>")
+            If Attr(m.Value, "value") = value Then Return Attr(m.Value, "name")
+        Next
+        Return Nothing
     End Function
 
     Private Shared Function Attr(tag As String, name As String) As String

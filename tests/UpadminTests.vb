@@ -1,8 +1,8 @@
 Public Class UpadminTests
     Private Shared Function Change(password As String, again As String) As String
-        Dim site As New Site()
-        site.Open("upadmin.aspx")
-        Return site.Post(New Dictionary(Of String, String) From {{"TextBox1", "admin"}, {"TextBox2", password}, {"TextBox3", again}, {"Button2", "修改"}})
+        Dim browser As New Site()
+        browser.Open("upadmin.aspx")
+        Return browser.Post(New Dictionary(Of String, String) From {{"TextBox1", "admin"}, {"TextBox2", password}, {"TextBox3", again}, {"Button2", "修改"}})
     End Function
 
     <Fact>

@@ -53,14 +53,13 @@ pid $RUN/nginx.pid;
 error_log $RUN/nginx.log;
 events {}
 http {
-  include /etc/nginx/mime.types;
   access_log off;
   client_body_temp_path $RUN/tmp;
   fastcgi_temp_path $RUN/tmp;
   server {
     listen 127.0.0.1:$WEB_PORT;
     root $ROOT/src;
-    location ~ \.aspx$ {
+    location / {
       fastcgi_pass 127.0.0.1:$FCGI_PORT;
       include /etc/nginx/fastcgi_params;
       fastcgi_param PATH_INFO "";

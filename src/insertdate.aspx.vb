@@ -10,11 +10,12 @@ Public Partial Class admin_insertdate
         savadir = Server.MapPath("~/images/upimg/")
         Dim islegal As Boolean = False
         Dim filename As String = CStr(DateAndTime.Year(Now))
-        filename = filename & DateAndTime.Month(Now)
-        filename = filename & DateAndTime.Day(Now)
-        filename = filename & DateAndTime.Hour(Now)
-        filename = filename & DateAndTime.Minute(Now)
-        filename = filename & DateAndTime.Second(Now)
+        filename = filename & DateAndTime.Month(Now).ToString("00")
+        filename = filename & DateAndTime.Day(Now).ToString("00")
+        filename = filename & DateAndTime.Hour(Now).ToString("00")
+        filename = filename & DateAndTime.Minute(Now).ToString("00")
+        filename = filename & DateAndTime.Second(Now).ToString("00")
+        filename = filename & Now.Millisecond.ToString("000")
         If Page.IsPostBack Then
             If (Not (FileUpload1.HasFile)) Then
                 fullpath = "images\noimg.gif"
@@ -56,6 +57,7 @@ Public Partial Class admin_insertdate
         tmp = Replace(TextBox5.Text, vbCrLf, "<br>")
         Try
             uploadimg()
+            If fullpath Is Nothing Then Exit Sub
             SqlDataSource1.InsertCommand = "INSERT INTO [info] ([id], [name], [class], [grade], [branch], [state], [place], [buydate], [regdate], [master], [imgurl], [teacher], [content]) " & _
               "  VALUES(?,?,?,?,?,?,?,?,now(),?,?,?,?)"
             SqlDataSource1.InsertParameters.Clear()

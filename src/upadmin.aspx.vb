@@ -17,8 +17,11 @@ Public Partial Class admin_upadmin
             SqlDataSource1.UpdateParameters.Clear()
             AddTextParameter(SqlDataSource1.UpdateParameters, "passwd", FormsAuthentication.HashPasswordForStoringInConfigFile(TextBox2.Text, "sha1"))
             AddTextParameter(SqlDataSource1.UpdateParameters, "user", TextBox1.Text)
-            SqlDataSource1.Update()
-            Response.Write("密码修改成功，请保存好")
+            If SqlDataSource1.Update() > 0 Then
+                Response.Write("密码修改成功，请保存好")
+            Else
+                Response.Write("你的输入有错误，请自行查询！")
+            End If
         End If
     End Sub
 

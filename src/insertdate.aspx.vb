@@ -9,13 +9,14 @@ Public Partial Class admin_insertdate
         Dim filetp As String
         savadir = Server.MapPath("~/images/upimg/")
         Dim islegal As Boolean = False
-        Dim filename As String = CStr(DateAndTime.Year(Now))
-        filename = filename & DateAndTime.Month(Now).ToString("00")
-        filename = filename & DateAndTime.Day(Now).ToString("00")
-        filename = filename & DateAndTime.Hour(Now).ToString("00")
-        filename = filename & DateAndTime.Minute(Now).ToString("00")
-        filename = filename & DateAndTime.Second(Now).ToString("00")
-        filename = filename & Now.Millisecond.ToString("000")
+        Dim stamp As Date = Now
+        Dim filename As String = CStr(DateAndTime.Year(stamp))
+        filename = filename & DateAndTime.Month(stamp).ToString("00")
+        filename = filename & DateAndTime.Day(stamp).ToString("00")
+        filename = filename & DateAndTime.Hour(stamp).ToString("00")
+        filename = filename & DateAndTime.Minute(stamp).ToString("00")
+        filename = filename & DateAndTime.Second(stamp).ToString("00")
+        filename = filename & stamp.Millisecond.ToString("000")
         If Page.IsPostBack Then
             If (Not (FileUpload1.HasFile)) Then
                 fullpath = "images\noimg.gif"

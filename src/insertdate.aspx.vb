@@ -18,7 +18,7 @@ Public Partial Class admin_insertdate
         filename = filename & DateAndTime.Second(stamp).ToString("00")
         filename = filename & stamp.Millisecond.ToString("000")
         If Page.IsPostBack Then
-            If (Not (FileUpload1.HasFile)) Then
+            If Not FileUpload1.HasFile Then
                 fullpath = "images\noimg.gif"
             Else
                 filetp = Path.GetExtension(FileUpload1.FileName).ToLower()
@@ -54,8 +54,7 @@ Public Partial Class admin_insertdate
     End Sub
 
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim tmp As String = TextBox1.Text
-        tmp = Replace(TextBox5.Text, vbCrLf, "<br>")
+        Dim content As String = Replace(TextBox5.Text, vbCrLf, "<br>")
         Try
             uploadimg()
             If fullpath Is Nothing Then Exit Sub
@@ -73,7 +72,7 @@ Public Partial Class admin_insertdate
             AddTextParameter(SqlDataSource1.InsertParameters, "master", DropDownList5.SelectedValue)
             AddTextParameter(SqlDataSource1.InsertParameters, "imgurl", fullpath)
             AddTextParameter(SqlDataSource1.InsertParameters, "teacher", TextBox7.Text)
-            AddTextParameter(SqlDataSource1.InsertParameters, "content", tmp)
+            AddTextParameter(SqlDataSource1.InsertParameters, "content", content)
             SqlDataSource1.Insert()
             Response.Write("数据录入成功.")
         Catch ex As Exception
